@@ -1,22 +1,16 @@
 Imports System.Data
 Imports Cylaza.Mediware.CAS.Core
-Imports Cylaza.Mediware.CAS.Domain
 Imports Xunit
 
 Public Class ProgressNotesListTests
-    Private Shared Sub Save(ByVal patient As String, ByVal extSlno As String, ByVal doCode As String, ByVal progressDate As Date, ByVal note As String)
-        Call New OutPatientBLL().EmpanelledPatientProgressNotes(New EmpanelledProgressDto With {
-            .PT_NO = patient, .EXTSLNO = extSlno, .DO_CODE = doCode, .REF_DOCODE = "", .PROGRESSDATE = progressDate, .PROGRESSNOTE = note, .PROGSLNO = ""})
-    End Sub
-
     <Fact>
     Public Sub ListHoldsOnlyThatPatientEmpanelmentAndDoctorNewestFirst()
         Dim patient As String = NewPatientNo("LIST")
-        Save(patient, "E1", "D1", #1/3/2026 9:00:00 AM#, "older")
-        Save(patient, "E1", "D1", #1/4/2026 9:00:00 AM#, "newer")
-        Save(NewPatientNo("LIST"), "E1", "D1", #1/5/2026 9:00:00 AM#, "another patient")
-        Save(patient, "E2", "D1", #1/5/2026 9:00:00 AM#, "another empanelment")
-        Save(patient, "E1", "D2", #1/5/2026 9:00:00 AM#, "another doctor")
+        SaveNote(patient, "E1", "D1", #1/3/2026 9:00:00 AM#, "older")
+        SaveNote(patient, "E1", "D1", #1/4/2026 9:00:00 AM#, "newer")
+        SaveNote(NewPatientNo("LIST"), "E1", "D1", #1/5/2026 9:00:00 AM#, "another patient")
+        SaveNote(patient, "E2", "D1", #1/5/2026 9:00:00 AM#, "another empanelment")
+        SaveNote(patient, "E1", "D2", #1/5/2026 9:00:00 AM#, "another doctor")
 
         Dim notes As DataTable = New OutPatientBLL().GetEmpanelledPatientProgressNotes(patient, "E1", "D1", 0)
 

@@ -1,4 +1,6 @@
 Imports System.Configuration
+Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
 Imports Npgsql
 
 ' The site's database, as the tests reach it: rows that other parts of the hospital's system write go in directly.
@@ -12,6 +14,12 @@ Module TestDatabase
             connection.Open()
             command.ExecuteNonQuery()
         End Using
+    End Sub
+
+    ' A new note, saved as the page method saves it.
+    Sub SaveNote(ByVal patient As String, ByVal extSlno As String, ByVal doCode As String, ByVal progressDate As Date, ByVal note As String)
+        Call New OutPatientBLL().EmpanelledPatientProgressNotes(New EmpanelledProgressDto With {
+            .PT_NO = patient, .EXTSLNO = extSlno, .DO_CODE = doCode, .REF_DOCODE = "", .PROGRESSDATE = progressDate, .PROGRESSNOTE = note, .PROGSLNO = ""})
     End Sub
 
     ' A patient number that no other test or earlier run has used.
