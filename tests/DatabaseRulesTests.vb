@@ -26,12 +26,12 @@ Public Class AdmissionCheckTests
         Dim check As New PatientBLL
         Assert.Equal("", check.PatientCheckAdmition("D1", patient, "V1"))
 
-        Execute("INSERT INTO IP_ADMISSIONS (PT_NO, VISIT_NO, DO_CODE, ADMIT_DATE) VALUES (@p0, 'V1', 'D1', now())", patient)
+        Query("INSERT INTO IP_ADMISSIONS (PT_NO, VISIT_NO, DO_CODE, ADMIT_DATE) VALUES (@p0, 'V1', 'D1', now())", patient)
         Assert.Equal("ExistAdmn", check.PatientCheckAdmition("D1", patient, "V1"))
         Assert.Equal("", check.PatientCheckAdmition("D1", patient, "V2"))
         Assert.Equal("", check.PatientCheckAdmition("D2", patient, "V1"))
 
-        Execute("UPDATE IP_ADMISSIONS SET DISCHARGE_DATE = now() WHERE PT_NO = @p0", patient)
+        Query("UPDATE IP_ADMISSIONS SET DISCHARGE_DATE = now() WHERE PT_NO = @p0", patient)
         Assert.Equal("", check.PatientCheckAdmition("D1", patient, "V1"))
     End Sub
 End Class

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports Cylaza.Mediware.CAS.Core
 Imports Xunit
 
 Public Class OpenJobTests
@@ -16,7 +17,7 @@ Public Class OpenJobTests
         Assert.Contains("id=""hdnIrnSlno"" type=""hidden"" value=""" & ListedNotes(page)(0) & """", page)
         Assert.DoesNotContain(".attr('disabled', 'disabled')", page)
 
-        Execute("INSERT INTO IP_ADMISSIONS (PT_NO, VISIT_NO, DO_CODE, ADMIT_DATE) VALUES (@p0, 'V1', 'D1', now())", patient)
+        Query("INSERT INTO IP_ADMISSIONS (PT_NO, VISIT_NO, DO_CODE, ADMIT_DATE) VALUES (@p0, 'V1', 'D1', now())", patient)
         Assert.Contains("$('#btnNew,#TxtDate,#TxtRemarks,#btnCancel,#btSave').attr('disabled', 'disabled')", OpenPage(PageUrl(patient)))
     End Sub
 End Class
