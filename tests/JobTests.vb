@@ -38,11 +38,11 @@ Public Class SaveJobTests
     End Sub
 
     <Fact>
-    Public Sub EmptyProgresDateSavesNothingAndIsLogged()
+    Public Sub EmptyProgresDateSavesNothingAnswersFalseAndIsLogged()
         Dim patient As String = NewPatientNo("SAVE")
         Dim logged As Long = If(File.Exists(LogFile), New FileInfo(LogFile).Length, 0)
 
-        Assert.Equal("{""d"":true}", SaveThroughPage(patient, "", "never saved", ""))
+        Assert.Equal("{""d"":false}", SaveThroughPage(patient, "", "never saved", ""))
 
         Assert.Empty(ListedNotes(OpenPage(PageUrl(patient))))
         Dim entry As String = File.ReadAllText(LogFile).Substring(CInt(logged))

@@ -71,13 +71,13 @@ Public Class EMR_EmpanelledDailyNotes
             objProgNoteDto.PROGRESSNOTE = paramData.Item("ProgressNotes")
             objProgNoteDto.PROGSLNO = paramData.Item("ProgSlno")
             objOutPatBLL.EmpanelledPatientProgressNotes(objProgNoteDto)
+            result = True
         Catch ex As Exception
             genFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " +
                         HttpContext.Current.Request.RawUrl, ex, "", "")
 
         End Try
 
-        result = True
         Return result
 
     End Function
@@ -194,7 +194,7 @@ Public Class EMR_EmpanelledDailyNotes
 
                 If IsDBNull(dtOPDetail.Rows(0)("EDD_DATE")) = False Then
                     TxtDate.Value = genFun.GetDateString(dtOPDetail.Rows(0)("EDD_DATE"), "dd/MM/yyyy hh:mm tt")
-                    TxtRemarks.Value = dtOPDetail.Rows(0)("EDC_NOTES")
+                    TxtRemarks.Value = IIf(IsDBNull(dtOPDetail.Rows(0)("EDC_NOTES")), "", dtOPDetail.Rows(0)("EDC_NOTES"))
 
                 End If
 
