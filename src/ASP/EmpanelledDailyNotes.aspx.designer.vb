@@ -130,11 +130,7 @@ Namespace ASP
             Me.WriteUTF8ResourceString(__w, 6568, 1574, True)
             __w.Write(DateTime.Now.ToString("dd/MM/yyyy hh:mm tt"))
             Me.WriteUTF8ResourceString(__w, 8142, 268, True)
-            Dim writer As HtmlTextWriter = __w
-            Dim admitDate As String = Request("AdmitDate")
-            Dim separators(0) As Char
-            separators(0) = " "c
-            writer.Write(HttpUtility.JavaScriptStringEncode(admitDate.Split(separators)(0).Trim()))
+            __w.Write(HttpUtility.JavaScriptStringEncode(Request("AdmitDate").Split(" "c)(0).Trim()))
             __w.Write("'," & vbCrLf & "                formatDate:'d/m/Y', " & vbCrLf & "                maxDate: '")
             __w.Write(DateTime.Now.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture))
             Me.WriteUTF8ResourceString(__w, 8410, 2515, True)
